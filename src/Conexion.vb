@@ -1,0 +1,9 @@
+Imports ChartFX.WinForms
+Public Delegate Sub UtilRegistryEventHandler(ByVal message As String)
+Module Conexion
+    Public WebDs As WebRef.Service
+
+    'Modulos para conexion a BDs
+    Public MyUnico, MyUser As String
+    Public MyPassword As String
+End Module
