@@ -4,6 +4,7 @@ Module Conexion
     Public WebDs As WebRef.Service
 
     'Modulos para conexion a BDs
-    Public MyUnico, MyUser As String
+    Public MyUnico As String = KeySeed
+    Public MyUser As String
     Public MyPassword As String
 End Module
