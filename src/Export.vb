@@ -88,14 +88,14 @@ Module Export
         Dim View As ContourView = MyGrid.View
         Dim Horizontal = View.HorizontalAxis, Vertical = View.VerticalAxis
         Dim Hechos As Integer = View.VisibleFacts.Count
-        Dim Niveles As Integer = Nivel(Horizontal), Columnas As Integer = Nivel(Vertical)
+        Dim Niveles As Integer = Horizontal.Width, Columnas As Integer = Math.Max(1, Vertical.Width)
         Dim Tabla As New List(Of Celda())
         For r As Integer = 0 To Niveles
             Dim Fila(Columnas + Horizontal.Length * Hechos - 1) As Celda
             For j As Integer = 0 To Columnas - 1
                 If r = Niveles AndAlso j < Vertical.Dims.Count Then
                     Fila(j) = Texto(Vertical.Dims(j).Name, Tipo.Titulo)
-                ElseIf r < Niveles AndAlso j = Columnas - 1 AndAlso r < Horizontal.Dims.Count Then
+                ElseIf r < Niveles AndAlso j = Columnas - 1 Then
                     Fila(j) = Texto(Horizontal.Dims(r).Name, Tipo.Titulo)
                 Else
                     Fila(j) = Texto("", Tipo.Titulo)
@@ -106,7 +106,7 @@ Module Export
                     If r = Niveles Then
                         Fila(Columnas + x * Hechos + f) = Texto(View.VisibleFacts(f).Caption, Tipo.Hecho)
                     Else
-                        Fila(Columnas + x * Hechos + f) = Cabecera(Horizontal.Sections(x).Datapoint, r, Niveles, f > 0)
+                        Fila(Columnas + x * Hechos + f) = Cabecera(Horizontal, x, r, f > 0)
                     End If
                 Next
             Next
@@ -114,15 +114,14 @@ Module Export
         Next
         For y As Integer = 0 To Vertical.Length - 1
             Dim Fila(Columnas + Horizontal.Length * Hechos - 1) As Celda
-            Dim Punto = Vertical.Sections(y).Datapoint
             For j As Integer = 0 To Columnas - 1
-                Fila(j) = Cabecera(Punto, j, Columnas, False)
+                Fila(j) = Cabecera(Vertical, y, j, False)
             Next
             For x As Integer = 0 To Horizontal.Length - 1
-                Dim EsTotal As Boolean = Punto.Cardinality < Columnas OrElse Horizontal.Sections(x).Datapoint.Cardinality < Niveles
+                Dim Totales As Boolean = EsTotal(Vertical, y) OrElse EsTotal(Horizontal, x)
                 For f As Integer = 0 To Hechos - 1
                     Dim Resultado As CalcResult = View.Cell(x, y).GetValue(View.VisibleFacts(f))
-                    Fila(Columnas + x * Hechos + f) = Texto("", If(EsTotal, Tipo.Total, Tipo.Valor))
+                    Fila(Columnas + x * Hechos + f) = Texto("", If(Totales, Tipo.Total, Tipo.Valor))
                     If Resultado.IsValid Then
                         Fila(Columnas + x * Hechos + f).Numero = CDbl(Resultado.Value)
                         Fila(Columnas + x * Hechos + f).Texto = CDbl(Resultado.Value).ToString("#,0.##")
@@ -135,23 +134,22 @@ Module Export
     End Function
 
     ''' <summary>
-    ''' Levels an axis shows: its dimensions down to the drill-down level, at least one.
+    ''' The header of an axis' section for one of its dimensions, as the grid shows it: its value,
+    ''' "Total" just after its values on a subtotal, "Grand total" on the grand total.
     ''' </summary>
-    Private Function Nivel(ByVal Eje As Object) As Integer
-        If Eje.Dims.Count = 0 Then Return 1
-        Return Eje.DrillDownLevel + 1
+    Private Function Cabecera(ByVal Eje As Object, ByVal Seccion As Integer, ByVal Nivel As Integer, ByVal Vacia As Boolean) As Celda
+        Dim Punto As ContourDatapoint = Eje.Sections(Seccion).Datapoint
+        Dim Clase As Tipo = If(EsTotal(Eje, Seccion), Tipo.Total, Tipo.Miembro)
+        If Vacia OrElse Nivel > Punto.Cardinality Then Return Texto("", Clase)
+        If Nivel < Punto.Cardinality Then Return Texto(CStr(Punto.GetDimValue(Nivel)), Clase)
+        Return Texto(If(Punto.Cardinality = 0, "Grand total", "Total"), Clase)
     End Function
 
     ''' <summary>
-    ''' A section's header at one level: its dimension value, "Total" just after its last value
-    ''' when it is a subtotal, "Grand total" for the grand total.
+    ''' A subtotal or the grand total: a section above the axis' drill-down level.
     ''' </summary>
-    Private Function Cabecera(ByVal Punto As ContourDatapoint, ByVal Nivel As Integer, ByVal Niveles As Integer, ByVal Vacia As Boolean) As Celda
-        Dim Clase As Tipo = If(Punto.Cardinality < Niveles, Tipo.Total, Tipo.Miembro)
-        If Vacia Then Return Texto("", Clase)
-        If Nivel < Punto.Cardinality Then Return Texto(CStr(Punto.GetDimValue(Nivel)), Clase)
-        If Nivel > Punto.Cardinality Then Return Texto("", Clase)
-        Return Texto(If(Punto.Cardinality = 0, "Grand total", "Total"), Clase)
+    Private Function EsTotal(ByVal Eje As Object, ByVal Seccion As Integer) As Boolean
+        Return Eje.Sections(Seccion).Datapoint.Cardinality <= Eje.DrillDownLevel
     End Function
 
     Private Function Texto(ByVal Valor As String, ByVal Clase As Tipo) As Celda
