@@ -164,12 +164,18 @@ Public Class InformesTests
     End Sub
 
     <Fact>
-    Public Sub ClosingTheLastTabGreysTheCubeItemsAndClosingAsksFirst()
+    Public Sub ClickedTabTakesTheJobsAndClosingTheLastTabGreysTheCubeItems()
         Run(Sub()
-                Abrir()
                 While Pestanas.Items.VisibleCount > 0
-                    Pestanas.Items.Remove(Pestanas.Items(0))
+                    Clic(Pestanas, Pestanas.Width - 5, 5)
                 End While
+                Dim Primero As ContourGrid = Abrir(), Segundo As ContourGrid = Abrir()
+                Clic(Pestanas, 5, 5)
+                Assert.Same(Primero, Pestanas.SelectedItem.Controls(0))
+                Menu(Informes, "Collapse cube")
+                Assert.Equal({"East,West,*", "Boston,Miami,East,Denver,West,*"}, {Miembros(Primero.View.VerticalAxis), Miembros(Segundo.View.VerticalAxis)})
+                Clic(Pestanas, Pestanas.Width - 5, 5)
+                Clic(Pestanas, Pestanas.Width - 5, 5)
                 Assert.False(Pestanas.Visible)
                 Assert.False(Informes.MainMenuStrip.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "Save cube").Enabled)
                 Responder(Pulsar("Cancel"))

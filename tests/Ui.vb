@@ -98,6 +98,11 @@ Public Module Ui
         Invocar(Caja, "OnKeyUp", New KeyEventArgs(Tecla))
     End Sub
 
+    Public Sub Clic(ByVal Objeto As Control, ByVal x As Integer, ByVal y As Integer)
+        Invocar(Objeto, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+        Invocar(Objeto, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+    End Sub
+
     Private Sub Invocar(ByVal Objeto As Object, ByVal Metodo As String, ByVal Argumento As Object)
         Objeto.GetType().GetMethod(Metodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Objeto, {Argumento})
     End Sub
