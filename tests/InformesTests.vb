@@ -52,9 +52,13 @@ Public Class InformesTests
                 Assert.Equal(16865.5, Total(Grid))
                 Pestanas.SelectedItem.Tag = "http://127.0.0.1:8089/Cubos/ventas.cube"
                 Menu(Informes, "Format", "Open format")
+                Abrir(Muestra.Replace("Region", "Zona"))
+                Responder(Archivo(Formato))
+                Menu(Informes, "Format", "Open format")
             End Sub)
-        Assert.Equal(1, Mensajes.Count)
+        Assert.Equal(2, Mensajes.Count)
         Assert.StartsWith("Automatic formatting does not apply", Mensajes(0))
+        Assert.Contains("compatible with the 'cube' selected.", Mensajes(1))
     End Sub
 
     <Fact>
