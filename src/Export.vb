@@ -180,9 +180,9 @@ Module Export
         Dim Estilos As New StringBuilder, Hojas As New StringBuilder
         For i As Integer = 0 To Pestanas.Count - 1
             Dim MyGrid As ContourGrid = Pestanas(i).Controls.Item(0)
-            For Each Clase As Tipo In [Enum].GetValues(GetType(Tipo))
+            For Each Clase As Tipo In If(ConFormato, [Enum].GetValues(GetType(Tipo)), New Tipo() {})
                 Dim e As Object = Estilo(MyGrid, Clase)
-                If ConFormato Then Estilos.Append("<Style ss:ID=""s" & i & "_" & CInt(Clase) & """><Font ss:FontName=""" & e.Font.Name & """ ss:Size=""" & CSng(e.Font.Size).ToString(CultureInfo.InvariantCulture) & """ ss:Color=""" & Hex(e.ForeColor) & """" & If(e.Font.Bold, " ss:Bold=""1""", "") & "/>" & If(e.BackColor.A > 0, "<Interior ss:Color=""" & Hex(e.BackColor) & """ ss:Pattern=""Solid""/>", "") & "</Style>")
+                Estilos.Append("<Style ss:ID=""s" & i & "_" & CInt(Clase) & """><Font ss:FontName=""" & e.Font.Name & """ ss:Size=""" & CSng(e.Font.Size).ToString(CultureInfo.InvariantCulture) & """ ss:Color=""" & Hex(e.ForeColor) & """" & If(e.Font.Bold, " ss:Bold=""1""", "") & "/>" & If(e.BackColor.A > 0, "<Interior ss:Color=""" & Hex(e.BackColor) & """ ss:Pattern=""Solid""/>", "") & "</Style>")
             Next
             Hojas.Append("<Worksheet ss:Name=""" & SecurityElement.Escape(Pestanas(i).Caption) & """><Table>")
             For Each Fila As Celda() In LeerRejilla(MyGrid)

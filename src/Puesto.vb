@@ -22,7 +22,7 @@ Module Puesto
     ''' <summary>
     ''' The key for a workstation code, by the rule of frmPass.TxtValidacion_KeyUp.
     ''' </summary>
-    Public Function ClaveDePuesto(ByVal Codigo As String) As String
+    Private Function ClaveDePuesto(ByVal Codigo As String) As String
         Dim sp() As String = Split(Codigo, ",")
         Return CLng(((CInt(sp(0)) + CInt(sp(2)) + CInt(sp(4))) * (CInt(sp(1)) + CInt(sp(3)) + CInt(sp(5))) * (CInt(sp(6)) + CInt(sp(7)) + CInt(sp(8)))) ^ 2).ToString
     End Function

@@ -55,6 +55,7 @@ Public Class InformesTests
                 Abrir(Muestra.Replace("Region", "Zona"))
                 Responder(Archivo(Formato))
                 Menu(Informes, "Format", "Open format")
+                Clic(Pestanas, Pestanas.Width - 5, 5)
             End Sub)
         Assert.Equal(2, Mensajes.Count)
         Assert.StartsWith("Automatic formatting does not apply", Mensajes(0))
