@@ -121,10 +121,11 @@ Module Export
                 Dim Totales As Boolean = EsTotal(Vertical, y) OrElse EsTotal(Horizontal, x)
                 For f As Integer = 0 To Hechos - 1
                     Dim Resultado As CalcResult = View.Cell(x, y).GetValue(View.VisibleFacts(f))
-                    Fila(Columnas + x * Hechos + f) = Texto("", If(Totales, Tipo.Total, Tipo.Valor))
+                    Dim c As Integer = Columnas + x * Hechos + f
+                    Fila(c) = Texto("", If(Totales, Tipo.Total, Tipo.Valor))
                     If Resultado.IsValid Then
-                        Fila(Columnas + x * Hechos + f).Numero = CDbl(Resultado.Value)
-                        Fila(Columnas + x * Hechos + f).Texto = CDbl(Resultado.Value).ToString("#,0.##")
+                        Fila(c).Numero = CDbl(Resultado.Value)
+                        Fila(c).Texto = CDbl(Resultado.Value).ToString("#,0.##")
                     End If
                 Next
             Next
@@ -180,10 +181,12 @@ Module Export
         Dim Estilos As New StringBuilder, Hojas As New StringBuilder
         For i As Integer = 0 To Pestanas.Count - 1
             Dim MyGrid As ContourGrid = Pestanas(i).Controls.Item(0)
-            For Each Clase As Tipo In If(ConFormato, [Enum].GetValues(GetType(Tipo)), New Tipo() {})
-                Dim e As Object = Estilo(MyGrid, Clase)
-                Estilos.Append("<Style ss:ID=""s" & i & "_" & CInt(Clase) & """><Font ss:FontName=""" & e.Font.Name & """ ss:Size=""" & CSng(e.Font.Size).ToString(CultureInfo.InvariantCulture) & """ ss:Color=""" & Hex(e.ForeColor) & """" & If(e.Font.Bold, " ss:Bold=""1""", "") & "/>" & If(e.BackColor.A > 0, "<Interior ss:Color=""" & Hex(e.BackColor) & """ ss:Pattern=""Solid""/>", "") & "</Style>")
-            Next
+            If ConFormato Then
+                For Each Clase As Tipo In [Enum].GetValues(GetType(Tipo))
+                    Dim e As Object = Estilo(MyGrid, Clase)
+                    Estilos.Append("<Style ss:ID=""s" & i & "_" & CInt(Clase) & """><Font ss:FontName=""" & e.Font.Name & """ ss:Size=""" & CSng(e.Font.Size).ToString(CultureInfo.InvariantCulture) & """ ss:Color=""" & Hex(e.ForeColor) & """" & If(e.Font.Bold, " ss:Bold=""1""", "") & "/>" & If(e.BackColor.A > 0, "<Interior ss:Color=""" & Hex(e.BackColor) & """ ss:Pattern=""Solid""/>", "") & "</Style>")
+                Next
+            End If
             Hojas.Append("<Worksheet ss:Name=""" & SecurityElement.Escape(Pestanas(i).Caption) & """><Table>")
             For Each Fila As Celda() In LeerRejilla(MyGrid)
                 Hojas.Append("<Row>")
