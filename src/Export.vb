@@ -179,6 +179,7 @@ Module Export
     ''' </summary>
     Private Function Libro(ByVal Pestanas As List(Of FATabStripItem), ByVal ConFormato As Boolean) As String
         Dim Estilos As New StringBuilder, Hojas As New StringBuilder
+        Dim Nombres As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
         For i As Integer = 0 To Pestanas.Count - 1
             Dim MyGrid As ContourGrid = Pestanas(i).Controls.Item(0)
             If ConFormato Then
@@ -187,7 +188,7 @@ Module Export
                     Estilos.Append("<Style ss:ID=""s" & i & "_" & CInt(Clase) & """><Font ss:FontName=""" & e.Font.Name & """ ss:Size=""" & CSng(e.Font.Size).ToString(CultureInfo.InvariantCulture) & """ ss:Color=""" & Hex(e.ForeColor) & """" & If(e.Font.Bold, " ss:Bold=""1""", "") & "/>" & If(e.BackColor.A > 0, "<Interior ss:Color=""" & Hex(e.BackColor) & """ ss:Pattern=""Solid""/>", "") & "</Style>")
                 Next
             End If
-            Hojas.Append("<Worksheet ss:Name=""" & SecurityElement.Escape(Pestanas(i).Caption) & """><Table>")
+            Hojas.Append("<Worksheet ss:Name=""" & SecurityElement.Escape(NombreHoja(Pestanas(i).Caption, Nombres)) & """><Table>")
             For Each Fila As Celda() In LeerRejilla(MyGrid)
                 Hojas.Append("<Row>")
                 For Each c As Celda In Fila
@@ -206,6 +207,22 @@ Module Export
         Return "<?xml version=""1.0""?>" & vbCrLf & "<?mso-application progid=""Excel.Sheet""?>" & vbCrLf &
             "<Workbook xmlns=""urn:schemas-microsoft-com:office:spreadsheet"" xmlns:ss=""urn:schemas-microsoft-com:office:spreadsheet"">" &
             "<Styles>" & Estilos.ToString & "</Styles>" & Hojas.ToString & "</Workbook>"
+    End Function
+
+    ''' <summary>
+    ''' A worksheet name that Excel takes: the caption without : \ / ? * [ ], at most 31 characters,
+    ''' and, where an earlier sheet of the workbook has it (in any case), a number at its end.
+    ''' </summary>
+    Private Function NombreHoja(ByVal Caption As String, ByVal Nombres As HashSet(Of String)) As String
+        Dim Base As String = String.Concat(Caption.Where(Function(c) Not ":\/?*[]".Contains(c)))
+        Dim Nombre As String = Left(Base, 31)
+        Dim n As Integer = 1
+        While Not Nombres.Add(Nombre)
+            n += 1
+            Dim Numero As String = " (" & n & ")"
+            Nombre = Left(Base, 31 - Numero.Length) & Numero
+        End While
+        Return Nombre
     End Function
 
     ''' <summary>

@@ -55,6 +55,28 @@ Public Class ExportTests
     End Sub
 
     <Fact>
+    Public Sub MultipleSheetsNameEachSheetAsExcelTakesIt()
+        Dim Cubo As String = Temporal("cube"), Ruta As String = Temporal("xls")
+        File.WriteAllText(Cubo, Muestra)
+        Dim Caption As String = Nothing
+        Run(Sub()
+                For Each Vez In {1, 2}
+                    Responder(Archivo(Cubo))
+                    Menu(Informes, "Open new cube")
+                Next
+                Caption = Pestanas.SelectedItem.Caption
+                Responder(Archivo(Ruta), Pulsar("OK"))
+                Menu(Informes, "Export to excel", "Export to multiple sheets")
+            End Sub)
+        Assert.True(Caption.Length > 31 AndAlso Caption.IndexOfAny(":/".ToCharArray) >= 0, Caption)
+        Dim ss As Xml.Linq.XNamespace = "urn:schemas-microsoft-com:office:spreadsheet"
+        Dim Nombres = Xml.Linq.XDocument.Load(Ruta).Descendants(ss + "Worksheet").Select(Function(h) h.Attribute(ss + "Name").Value).ToList
+        Assert.All(Nombres, Sub(n) Assert.Matches("^[^:\\/?*\[\]]{1,31}$", n))
+        Assert.Equal(Nombres.Count, Nombres.Distinct(StringComparer.OrdinalIgnoreCase).Count)
+        Assert.Equal(2, Nombres.Where(Function(n) n.StartsWith(Caption.Replace("/", "").Substring(0, 25))).Count)
+    End Sub
+
+    <Fact>
     Public Sub HtmlAndWordWriteTheGridAsATable()
         For Each Formato In {({"html", "Export to html"}), ({"doc", "Export to word"})}
             Dim Pagina As String = Exportar(Formato(0), Formato(1))
