@@ -197,7 +197,7 @@ Module ChartFX
                                 Dim de_a As ContourComponents.OLAP.ContourDatapoint
                                 de_a = mview.HorizontalAxis.Sections(nv_X).Datapoint
 
-                                If de_a.Cardinality > 0 Then
+                                If de_a.Cardinality > 0 AndAlso Not IsNothing(de_a.GetDimValue(de_a.Cardinality - 1)) Then
                                     Str = (de_a.GetDimValue(de_a.Cardinality - 1)).ToString ' Etiquetas ejes
                                     If de_a.Cardinality > 1 Then
                                         Str_2 = (de_a.GetDimValue(0)).ToString
@@ -217,9 +217,9 @@ Module ChartFX
                             Dim de_a As ContourComponents.OLAP.ContourDatapoint ' Etiquetas series
                             de_a = mview.VerticalAxis.Sections(nv_yint).Datapoint
                             For contV = 0 To de_a.Cardinality - 1
-                                Str = Str & (de_a.GetDimValue(contV)).ToString & "/"
+                                If Not IsNothing(de_a.GetDimValue(contV)) Then Str = Str & (de_a.GetDimValue(contV)).ToString & "/"
                             Next
-                            Str = Str.Substring(0, Str.Length - 1)
+                            If Str <> "" Then Str = Str.Substring(0, Str.Length - 1)
                             .Series(nv_yint + nv_yndx).Text = Str
                         End If
                         Str = ""
@@ -326,15 +326,15 @@ Module ChartFX
                             Dim de_a As ContourComponents.OLAP.ContourDatapoint
                             de_a = mview.HorizontalAxis.Sections(nv_x).Datapoint
 
-                            If de_a.Cardinality > 0 Then
+                            If de_a.Cardinality > 0 AndAlso Not IsNothing(de_a.GetDimValue(de_a.Cardinality - 1)) Then
                                 Str = (de_a.GetDimValue(de_a.Cardinality - 1)).ToString ' Etiquetas ejes
                                 If de_a.Cardinality > 1 Then
                                     Str_2 = (de_a.GetDimValue(0)).ToString
                                     Str = Str_2 & "/" & Str
                                 End If
                             End If
-                            .Data(Contornos, nv_x) = vResult_2.Value
                             If vResult_2.IsValid Then                 ' Calculo balores para el eje secundario SizeY
+                                .Data(Contornos, nv_x) = vResult_2.Value
                                 ' BubbleSize 1 uses the raw value. Mode 2 takes the radius of a
                                 ' sphere whose surface area is the value, so a value of 4*Pi
                                 ' (about 12.57) gives 1. Mode 3 takes the radius of a sphere whose
@@ -348,6 +348,7 @@ Module ChartFX
                                 End If
                                 .Data(nv_ndx, nv_x) = bsize
                             Else
+                                .Data(Contornos, nv_x) = 0
                                 .Data(nv_ndx, nv_x) = 0
                             End If
                             .AxisX.Labels(nv_x) = Str
@@ -362,9 +363,9 @@ Module ChartFX
                         Dim de_a As ContourComponents.OLAP.ContourDatapoint
                         de_a = mview.VerticalAxis.Sections(nv_y).Datapoint
                         For t As Integer = 0 To de_a.Cardinality - 1 Step 1
-                            Str = Str & (de_a.GetDimValue(t)).ToString & "/"
+                            If Not IsNothing(de_a.GetDimValue(t)) Then Str = Str & (de_a.GetDimValue(t)).ToString & "/"
                         Next
-                        Str = Str.Substring(0, Str.Length - 1)
+                        If Str <> "" Then Str = Str.Substring(0, Str.Length - 1)
                         .Series(Contornos).Text = Str
                         .Series(nv_ndx).Text = "Size"
                     End If

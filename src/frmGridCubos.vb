@@ -85,7 +85,7 @@ Public Class frmGridCubos
             If ds.Tables("Table").Rows.Count > 0 Then
                 Try
                     frmInformes.AbrirCubo(ds.Tables("Table").Rows(0).Item("direccion"), ds.Tables("Table").Rows(0).Item("fecha"))
-                    sq = "insert into cubosabiertos values('" & Replace(MyUser, "'", "''") & "','" & Replace(MyPassword, "'", "''") & "','" & Replace(MyUnico, "'", "''") & "',getdate()," & ListView.SelectedItems(0).Tag & ")"
+                    sq = "insert into cubosabiertos values('" & Replace(MyUser, "'", "''") & "','','" & Replace(MyUnico, "'", "''") & "',getdate()," & ListView.SelectedItems(0).Tag & ")"
                     WebDs.MyReader(sq, False, "SERVICE_KEY_PLACEHOLDER", "Table", "Visualizer")
                 Catch ex As Exception
                     MsgBox("Error opening file." & Chr(13) & Chr(10) & ex.Message, MsgBoxStyle.Critical, "ZalriDor {OnLine}")

@@ -157,9 +157,8 @@ Public Class frmInformes
             Dim result As DialogResult = ArchivoCube.ShowDialog()
             If result = DialogResult.OK Then
                 Call Me.AbrirCubo(ArchivoCube.FileName)
-            Else
-                ArchivoCube.Dispose()
             End If
+            ArchivoCube.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -194,6 +193,7 @@ Public Class frmInformes
                 Exit Sub
         End Select
         Export.Tab = Me.FatTabCnt.SelectedItem
+        If Export.Tab.Caption = "Help" Then Exit Sub
         Dim MyGrid As ContourGrid = Export.Tab.Controls.Item(0)
         ' IdGraf 1 to 3 draw a ChartFX gallery chart. IdGraf 4 to 6 draw bubble charts with style
         ' 1 to 3 (radius, area, volume).
@@ -247,11 +247,12 @@ Public Class frmInformes
             e.Cancel = True
             Exit Sub
         Else
-            Dim I As Integer = 0
-            ' Closes every other open form. This form is already closing and is left out.
-            While I <= Application.OpenForms.Count - 1
+            Dim I As Integer = Application.OpenForms.Count - 1
+            ' Closes every other open form, from the last, as each close takes it out of the list.
+            ' This form is already closing and is left out.
+            While I >= 0
                 If Application.OpenForms.Item(I).Name <> "frmInformes" Then Application.OpenForms.Item(I).Close()
-                I = I + 1
+                I = I - 1
             End While
         End If
 
@@ -513,6 +514,7 @@ Public Class frmInformes
 
     Private Sub BtnEmailCube_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnEmailCube.ItemClick
         Export.Tab = Me.FatTabCnt.SelectedItem
+        If Export.Tab.Caption = "Help" Then Exit Sub
         Dim MyGrid As ContourGrid = Export.Tab.Controls.Item(0)
         Dim ArchivoCube As String = ""
 
@@ -528,21 +530,22 @@ Public Class frmInformes
             MostrarProgressBar("Email", "Saving report...", 2)
             PerformStep("Saving report...")
             MicroCube.SaveCube(MyGrid.View.Cube, ArchivoCube)
+            PerformStep("Opening email application...")
+            SendMail("", "", "", "", "", ArchivoCube, True)
+            frmDialog.Close()
         End If
-        PerformStep("Opening email application...")
-        SendMail("", "", "", "", "", ArchivoCube, True)
-        frmDialog.Close()
     End Sub
 
     Private Sub BtnEmailExcel_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnEmailExcel.ItemClick
         ' The same name is passed to the export and used as the attachment path, so the two must
         ' stay in step.
         Dim ArchivoCube As String = "fileExcelOutlook"
+        Export.Tab = Me.FatTabCnt.SelectedItem
+        If Export.Tab.Caption = "Help" Then Exit Sub
+        Dim MyGrid As ContourGrid = Export.Tab.Controls.Item(0)
         MostrarProgressBar("Email", "Saving report...", 2)
         PerformStep("Saving report...")
         Export.ExportCube(1, 1, True, ArchivoCube)
-        Export.Tab = Me.FatTabCnt.SelectedItem
-        Dim MyGrid As ContourGrid = Export.Tab.Controls.Item(0)
         PerformStep("Opening email application...")
         SendMail("", "", "", "", "", ArchivoCube, True)
         frmDialog.Close()
@@ -680,14 +683,15 @@ Public Class frmInformes
                 Cursor.Current = Cursors.WaitCursor
                 ArchivoCube = ArchivoFormato.FileName
 
-                ' The old grid is removed first. The grid built from the format file then takes
-                ' its place at Controls(0).
-                Export.Tab.Controls.Remove(MyGrid)
-
                 Dim MiCubo As MicroCube = MicroCube.LoadMetadata(ArchivoCube, CubeLoadSaveMode.Binary)
-                MyGrid = CType(CType(MiCubo.Cube.Slices(0).Views(0), ContourView).Client, ContourGrid)
                 ' Binds the loaded layout to the tab's original cube file from Tag.
-                MyGrid.View.Cube.SetDataBinding(Nothing, Export.Tab.Tag)
+                MiCubo.Cube.SetDataBinding(Nothing, Export.Tab.Tag)
+
+                ' The old grid is removed only once the format has loaded and fits the cube, so a
+                ' refused format leaves the tab as it was. The grid built from the format file then
+                ' takes its place at Controls(0).
+                Export.Tab.Controls.Remove(MyGrid)
+                MyGrid = CType(CType(MiCubo.Cube.Slices(0).Views(0), ContourView).Client, ContourGrid)
                 MyGrid.Dock = DockStyle.Fill
 
                 MyGrid.View.Active = True
@@ -699,6 +703,7 @@ Public Class frmInformes
         Catch ex As Exception
             ' Inside Catch, Err.Number and Err.Description describe the exception just caught.
             MessageBox.Show("Error Number:  " & Err.Number & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Description:     " & Err.Description & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Make sure the format is trying to load is " & Chr(13) & Chr(10) & "compatible with the 'cube' selected.", "ZalriDor", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Cursor.Current = Cursors.Default
         End Try
 
     End Sub

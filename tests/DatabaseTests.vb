@@ -62,8 +62,9 @@ Public Class DatabaseTests
         Assert.Empty(Mensajes)
         Assert.Matches("^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d$", Strip.SelectedItem.Caption)
         Assert.Equal("http://127.0.0.1:8089/Cubos/ventas.cube", Strip.SelectedItem.Tag)
-        Dim Abiertos As DataSet = New ZalriDor.WebRef.Service().MyReader("select IdUser, IdCubo from cubosabiertos", True, "", "T", "")
+        Dim Abiertos As DataSet = New ZalriDor.WebRef.Service().MyReader("select IdUser, IdCubo, Password from cubosabiertos", True, "", "T", "")
         Assert.Equal("ana", Abiertos.Tables("T").Rows(0)(0))
         Assert.Equal(1L, Abiertos.Tables("T").Rows(0)(1))
+        Assert.Equal("", Abiertos.Tables("T").Rows(0)(2))
     End Sub
 End Class

@@ -55,6 +55,7 @@ Public Class InformesTests
                 Abrir(Muestra.Replace("Region", "Zona"))
                 Responder(Archivo(Formato))
                 Menu(Informes, "Format", "Open format")
+                Assert.IsType(Of ContourGrid)(Pestanas.SelectedItem.Controls(0))
                 Clic(Pestanas, Pestanas.Width - 5, 5)
             End Sub)
         Assert.Equal(2, Mensajes.Count)
@@ -145,6 +146,11 @@ Public Class InformesTests
                 Assert.Equal("Help", Pestanas.SelectedItem.Caption)
                 Assert.IsType(Of WebBrowser)(Pestanas.SelectedItem.Controls(0))
                 Assert.Single(Enumerable.Range(0, Pestanas.Items.VisibleCount).Where(Function(i) Pestanas.Items(i).Caption = "Help"))
+                ' The cube items do nothing on the Help tab.
+                Menu(Informes, "Graphics module", "Lines")
+                Menu(Informes, "Email", "Send a 'cube' file")
+                Menu(Informes, "Email", "Send an 'excel' file")
+                Assert.Empty(Mensajes)
                 Responder(Sub(f)
                               Picture = Control(Of PictureBox)(f, "P1").Visible
                               f.Close()

@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Job 13: both e-mail items show the progress window for their two steps and leave one message
-''' in the mail client's outbox with the file attached.
+''' in the mail client's outbox with the file of the selected tab attached.
 ''' </summary>
 Public Class MailTests
     <Fact>
@@ -14,10 +14,13 @@ Public Class MailTests
                          AddHandler Dialogo.FormClosed, Sub() Pasos.Add(Control(Of ProgressBar)(Dialogo, "Barra").Value)
                      End Sub
         Run(Sub()
+                Abrir(Muestra.Replace("|1200|30<", "|1234567|30<"))
+                Dim Primera As FarsiLibrary.Win.FATabStripItem = Pestanas.SelectedItem
                 Abrir()
                 Seguir()
                 Responder(Archivo(Cubo))
                 Menu(Informes, "Email", "Send a 'cube' file")
+                Pestanas.SelectedItem = Primera
                 Seguir()
                 Menu(Informes, "Email", "Send an 'excel' file")
             End Sub)
@@ -28,6 +31,7 @@ Public Class MailTests
         Assert.Contains(Convert.ToBase64String(File.ReadAllBytes(Cubo)).Substring(0, 60), Mensajes(0).Replace(vbCrLf, ""))
         Assert.Contains("fileExcelOutlook", Mensajes(1))
         Assert.StartsWith("<?xml", File.ReadAllText("fileExcelOutlook"))
+        Assert.Contains(">1234567<", File.ReadAllText("fileExcelOutlook"))
         Assert.Contains(Convert.ToBase64String(File.ReadAllBytes("fileExcelOutlook")).Substring(0, 60), Mensajes(1).Replace(vbCrLf, ""))
     End Sub
 End Class
