@@ -1,5 +1,3 @@
-Imports System.Web.Services.Protocols
-
 Module ChartFX
     ' ------------------------------------------------------
     '
@@ -10,7 +8,7 @@ Module ChartFX
     Private mview As ContourComponents.OLAP.ContourView    ' Modified view
 
     Public IdPest As Integer = 0
-    Public IdPest_2 As Integer = 0
+    Public IdPestGrafico As Integer = 0
 
     ''' <summary>
     ''' Returns a new view over the same slice that holds only the visible facts and has no totals.
@@ -46,25 +44,18 @@ Module ChartFX
 
 
 #Region "AgregarTab"
-    ''' <summary>
-    ''' Used by the bubble-size formulas in Grafico_burbuja.
-    ''' </summary>
-    Const Pi As Double = 3.14159265358979
     Sub Generar_Grafico(cgrid As ContourComponents.OLAP.ContourGrid, strtab As String, Optional BarrasOLineas As Global.ChartFX.WinForms.Gallery = Global.ChartFX.WinForms.Gallery.Bar)
             Dim Str As String = ""
-            Dim CadEstado As String = ""
             Dim vResult As ContourComponents.OLAP.CalcResult  ' Rdo. de agregac.
             Dim nChart As New Global.ChartFX.WinForms.Chart          ' Nuevo grafico
-            Dim Str_1 As String = ""
             Dim contV As Integer = 0
             Dim cell As ContourComponents.OLAP.ViewCell
-            Dim vphline As String = vbCrLf
 
             ' The grid's view is cloned before it is passed in, so nothing done to mview here
             ' touches the view on screen.
             mview = MakeViewClone(cgrid.View.Clone, True) ' Clone original view
 
-            Dim nv_X, nv_yint, nv_y, nv_yndx, nv_ndx As Long
+            Dim nv_x, nv_yint, nv_y, nv_yndx As Long
 
             If Not mview.Active Then
                 Exit Sub
@@ -72,7 +63,7 @@ Module ChartFX
             ' For example, 40 series of 30 points gives 1200 cells, which triggers the
             ' confirmation prompt.
             If mview.VerticalAxis.Length * mview.HorizontalAxis.Length > 1000 Then
-                If MsgBox("The graph is going to generate: " & vphline & FormatNumber(mview.VerticalAxis.Length, 0, , , True) & " series and" & vphline & FormatNumber(mview.HorizontalAxis.Length, 0, , , True) & " points by serie." & vphline & vphline & _
+                If MsgBox("The graph is going to generate: " & vbCrLf & FormatNumber(mview.VerticalAxis.Length, 0, , , True) & " series and" & vbCrLf & FormatNumber(mview.HorizontalAxis.Length, 0, , , True) & " points by serie." & vbCrLf & vbCrLf & _
                 "Are you sure you want to draw the graph?", vbInformation + vbYesNo, "ZalriDor") = vbNo Then
                     Exit Sub
                 End If
@@ -97,7 +88,6 @@ Module ChartFX
                         vResult = cell.GetValue(mview.VisibleFacts(0))
 
                         If vResult.IsValid Then
-                            Dim Str_2 As String = ""
                             Dim de_a As ContourComponents.OLAP.ContourDatapoint
                             de_a = mview.HorizontalAxis.Sections(nv_x).Datapoint
 
@@ -108,8 +98,7 @@ Module ChartFX
                                 If Not IsNothing(de_a.GetDimValue(de_a.Cardinality - 1)) Then ' Etiquetas ejes
                                     Str = de_a.GetDimValue(de_a.Cardinality - 1).ToString
                                     If de_a.Cardinality > 1 Then
-                                        Str_2 = (de_a.GetDimValue(0)).ToString
-                                        Str = Str_2 & "/" & Str
+                                        Str = de_a.GetDimValue(0).ToString & "/" & Str
                                     End If
                                 End If
                             End If
@@ -125,8 +114,6 @@ Module ChartFX
                             ' on the X axis.
                             .Data(nv_y, nv_x) = 0
                         End If
-
-                        nv_ndx = nv_ndx + 1
                     Next
 
                     ' Series text joins every non-null dimension value with "/" and then drops the
@@ -189,27 +176,25 @@ Module ChartFX
                         If BarrasOLineas <> Global.ChartFX.WinForms.Gallery.Pie Then
                             .Series(nv_yint + nv_yndx).Gallery = BarrasOLineas
                         End If
-                        For nv_X = 0 To mview.HorizontalAxis.Length - 1
-                            cell = mview.Cell(nv_X, nv_yint)
+                        For nv_x = 0 To mview.HorizontalAxis.Length - 1
+                            cell = mview.Cell(nv_x, nv_yint)
                             vResult = cell.GetValue(mview.VisibleFacts(1))
                             If vResult.IsValid Then
-                                Dim Str_2 As String = ""
                                 Dim de_a As ContourComponents.OLAP.ContourDatapoint
-                                de_a = mview.HorizontalAxis.Sections(nv_X).Datapoint
+                                de_a = mview.HorizontalAxis.Sections(nv_x).Datapoint
 
                                 If de_a.Cardinality > 0 AndAlso Not IsNothing(de_a.GetDimValue(de_a.Cardinality - 1)) Then
                                     Str = (de_a.GetDimValue(de_a.Cardinality - 1)).ToString ' Etiquetas ejes
                                     If de_a.Cardinality > 1 Then
-                                        Str_2 = (de_a.GetDimValue(0)).ToString
-                                        Str = Str_2 & "/" & Str
+                                        Str = de_a.GetDimValue(0).ToString & "/" & Str
                                     End If
                                 End If
 
-                                .Data(nv_yint + nv_yndx, nv_X) = vResult.Value
-                                .AxisX.Labels(nv_X) = Str
+                                .Data(nv_yint + nv_yndx, nv_x) = vResult.Value
+                                .AxisX.Labels(nv_x) = Str
                                 Str = ""
                             Else
-                                .Data(nv_yint + nv_yndx, nv_X) = 0
+                                .Data(nv_yint + nv_yndx, nv_x) = 0
                             End If
                         Next
 
@@ -246,20 +231,17 @@ Module ChartFX
 
             ' The chart window is shown before the tab is added, so the new tab opens in the
             ' visible window.
-            FrmChartFx.Show()
+            frmChartFx.Show()
             With nChart
                 .Dock = DockStyle.Fill
             End With
 
-            Dim Str_3 As String
-            Str_3 = "Graph "
             ' This module-level counter numbers chart tabs across both chart routines and is not
             ' reset in this module, so tab numbers keep rising for the session.
-            IdPest_2 += 1
-            Str_3 &= IdPest_2 & ": " & strtab
-            Dim tab1 As New FarsiLibrary.Win.FATabStripItem(Str_3.ToString, Nothing)
+            IdPestGrafico += 1
+            Dim tab1 As New FarsiLibrary.Win.FATabStripItem("Graph " & IdPestGrafico & ": " & strtab, Nothing)
             ' Passing True makes the new tab the selected one.
-            FrmChartFx.FatTabCnt.AddTab(tab1, True)
+            frmChartFx.FatTabCnt.AddTab(tab1, True)
             tab1.Controls.Add(nChart)
         End Sub
 
@@ -271,27 +253,23 @@ Module ChartFX
         ''' </summary>
         Sub Grafico_burbuja(cgrid As ContourComponents.OLAP.ContourGrid, strtab As String, BubbleSize As Long)
             Dim Str As String = ""
-            Dim Str_2 As String = ""
-            Dim CadEstado As String = ""
             Dim vResult_1, vResult_2 As ContourComponents.OLAP.CalcResult  ' Rdo. de agregac.
             Dim nChart As New Global.ChartFX.WinForms.Chart          ' Nuevo grafico
             Dim bsize As Double
 
-            Dim vphline As String = vbCrLf
-
             mview = MakeViewClone(cgrid.View.Clone, True) ' Clone original view
 
-            Dim nv_x, nv_y, nv_ndx, Contornos As Long
+            Dim nv_x, nv_y, SerieTamanos, SerieValores As Long
             If Not mview.Active Then
                 Exit Sub
             End If
             If mview.VisibleFacts.Count < 2 Then
-                MsgBox("To draw a bubble chart requires two dimensions," & vphline & _
-                "the first dimension gives the bubble size and" & vphline & _
+                MsgBox("To draw a bubble chart requires two dimensions," & vbCrLf & _
+                "the first dimension gives the bubble size and" & vbCrLf & _
                 "the second dimension is plotted on the 'Y' axis.", vbInformation, "ZalriDor")
                 Exit Sub
             ElseIf mview.VerticalAxis.Length * mview.HorizontalAxis.Length > 250 Then
-                If MsgBox("The graph is going to generate: " & vphline & FormatNumber(mview.VerticalAxis.Length, 0, , , True) & " series and" & vphline & FormatNumber(mview.HorizontalAxis.Length, 0, , , True) & " points by serie." & vphline & vphline & _
+                If MsgBox("The graph is going to generate: " & vbCrLf & FormatNumber(mview.VerticalAxis.Length, 0, , , True) & " series and" & vbCrLf & FormatNumber(mview.HorizontalAxis.Length, 0, , , True) & " points by serie." & vbCrLf & vbCrLf & _
                 "Are you sure you want to draw the graph?", vbInformation + vbYesNo, "ZalriDor") = vbNo Then
                     Exit Sub
                 End If
@@ -304,16 +282,16 @@ Module ChartFX
                 .Data.Points = mview.HorizontalAxis.Length
 
                 ' Recorro los puntos
-                For nv_y = 0 To mview.VerticalAxis.Length - 1 Step 1
-                    ' The series pair for row nv_y is Contornos = 2*nv_y (values) and nv_ndx =
-                    ' 2*nv_y+1 (sizes). For example, rows 0, 1 and 2 use pairs 0/1, 2/3 and 4/5,
-                    ' which is why Data.Series is twice the vertical length.
-                    Contornos = nv_ndx + 1
-                    If nv_y = 0 Then Contornos = 0
-                    nv_ndx = Contornos + 1
+                For nv_y = 0 To mview.VerticalAxis.Length - 1
+                    ' The series pair for row nv_y is SerieValores = 2*nv_y (values) and
+                    ' SerieTamanos = 2*nv_y+1 (sizes). For example, rows 0, 1 and 2 use pairs 0/1,
+                    ' 2/3 and 4/5, which is why Data.Series is twice the vertical length.
+                    SerieValores = SerieTamanos + 1
+                    If nv_y = 0 Then SerieValores = 0
+                    SerieTamanos = SerieValores + 1
                     ' Size series go on the secondary Y axis so their scale does not squeeze the
                     ' value axis; that axis is hidden further down.
-                    .Series(nv_ndx).AxisY = .AxisY2
+                    .Series(SerieTamanos).AxisY = .AxisY2
                     For nv_x = 0 To mview.HorizontalAxis.Length - 1
                         cell = mview.Cell(nv_x, nv_y)
                         vResult_1 = cell.GetValue(mview.VisibleFacts(0)) ' Variable utilizada para determinar el tamaño de las burbujas.
@@ -329,12 +307,11 @@ Module ChartFX
                             If de_a.Cardinality > 0 AndAlso Not IsNothing(de_a.GetDimValue(de_a.Cardinality - 1)) Then
                                 Str = (de_a.GetDimValue(de_a.Cardinality - 1)).ToString ' Etiquetas ejes
                                 If de_a.Cardinality > 1 Then
-                                    Str_2 = (de_a.GetDimValue(0)).ToString
-                                    Str = Str_2 & "/" & Str
+                                    Str = de_a.GetDimValue(0).ToString & "/" & Str
                                 End If
                             End If
                             If vResult_2.IsValid Then                 ' Calculo balores para el eje secundario SizeY
-                                .Data(Contornos, nv_x) = vResult_2.Value
+                                .Data(SerieValores, nv_x) = vResult_2.Value
                                 ' BubbleSize 1 uses the raw value. Mode 2 takes the radius of a
                                 ' sphere whose surface area is the value, so a value of 4*Pi
                                 ' (about 12.57) gives 1. Mode 3 takes the radius of a sphere whose
@@ -342,32 +319,32 @@ Module ChartFX
                                 If BubbleSize = 1 Then
                                     bsize = vResult_1.Value
                                 ElseIf BubbleSize = 2 Then
-                                    bsize = Math.Sqrt(vResult_1.Value / (4 * Pi))
+                                    bsize = Math.Sqrt(vResult_1.Value / (4 * Math.PI))
                                 ElseIf BubbleSize = 3 Then
-                                    bsize = Math.Pow(vResult_1.Value / (4 * Pi / 3), 1 / 3)
+                                    bsize = Math.Pow(vResult_1.Value / (4 * Math.PI / 3), 1 / 3)
                                 End If
-                                .Data(nv_ndx, nv_x) = bsize
+                                .Data(SerieTamanos, nv_x) = bsize
                             Else
-                                .Data(Contornos, nv_x) = 0
-                                .Data(nv_ndx, nv_x) = 0
+                                .Data(SerieValores, nv_x) = 0
+                                .Data(SerieTamanos, nv_x) = 0
                             End If
                             .AxisX.Labels(nv_x) = Str
                             Str = ""
                         Else
-                            .Data(Contornos, nv_x) = 0
-                            .Data(nv_ndx, nv_x) = 0
+                            .Data(SerieValores, nv_x) = 0
+                            .Data(SerieTamanos, nv_x) = 0
                         End If
                     Next
 
                     If mview.VerticalAxis.Sections(nv_y).Datapoint.Cardinality > 0 Then
                         Dim de_a As ContourComponents.OLAP.ContourDatapoint
                         de_a = mview.VerticalAxis.Sections(nv_y).Datapoint
-                        For t As Integer = 0 To de_a.Cardinality - 1 Step 1
+                        For t As Integer = 0 To de_a.Cardinality - 1
                             If Not IsNothing(de_a.GetDimValue(t)) Then Str = Str & (de_a.GetDimValue(t)).ToString & "/"
                         Next
                         If Str <> "" Then Str = Str.Substring(0, Str.Length - 1)
-                        .Series(Contornos).Text = Str
-                        .Series(nv_ndx).Text = "Size"
+                        .Series(SerieValores).Text = Str
+                        .Series(SerieTamanos).Text = "Size"
                     End If
 
                     Str = ""
@@ -406,15 +383,12 @@ Module ChartFX
             End With
             mview = Nothing
 
-            FrmChartFx.Show()
+            frmChartFx.Show()
             nChart.Dock = DockStyle.Fill
 
-            Dim Str_3 As String
-            Str_3 = "Graph "
-            IdPest_2 += 1
-            Str_3 &= IdPest_2 & ": " & strtab
-            Dim tab1 As New FarsiLibrary.Win.FATabStripItem(Str_3.ToString, Nothing)
-            FrmChartFx.FatTabCnt.AddTab(tab1, True)
+            IdPestGrafico += 1
+            Dim tab1 As New FarsiLibrary.Win.FATabStripItem("Graph " & IdPestGrafico & ": " & strtab, Nothing)
+            frmChartFx.FatTabCnt.AddTab(tab1, True)
             tab1.Controls.Add(nChart)
         End Sub
 
