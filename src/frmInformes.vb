@@ -17,7 +17,6 @@ Public Class frmInformes
     ''' Form-wide toggle for word wrap, shared by all tabs in the same way as SwapChk.
     ''' </summary>
     Dim JustChk As Boolean
-    Dim ArchivoTab() As String
 
     Private Sub BtnCubeAlternar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRotate.ItemClick
         Export.Tab = Me.FatTabCnt.SelectedItem
@@ -60,25 +59,17 @@ Public Class frmInformes
     Private Sub BtnCubeOrdabajo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOrdenarAbajo.ItemClick
         Export.Tab = Me.FatTabCnt.SelectedItem
         If Export.Tab.Caption = "Help" Then Exit Sub
-        Dim sorti As Long
         Dim MyGrid As ContourGrid = Export.Tab.Controls.Item(0)
-        Dim sortj As Long
         ' The selected cell picks the row or column of facts that drives the sort.
-        sorti = MyGrid.CurrentCell.Col
-        sortj = MyGrid.CurrentCell.Row
-        MyGrid.SortByFact(DimAxis.Vertical, sorti, sortj)
+        MyGrid.SortByFact(DimAxis.Vertical, MyGrid.CurrentCell.Col, MyGrid.CurrentCell.Row)
 
     End Sub
 
     Private Sub BtnCubeOrdderecha_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOrdenDer.ItemClick
         Export.Tab = Me.FatTabCnt.SelectedItem
         If Export.Tab.Caption = "Help" Then Exit Sub
-        Dim sorti As Long
         Dim MyGrid As ContourGrid = Export.Tab.Controls.Item(0)
-        Dim sortj As Long
-        sorti = MyGrid.CurrentCell.Col
-        sortj = MyGrid.CurrentCell.Row
-        MyGrid.SortByFact(DimAxis.Horizontal, sorti, sortj)
+        MyGrid.SortByFact(DimAxis.Horizontal, MyGrid.CurrentCell.Col, MyGrid.CurrentCell.Row)
     End Sub
 
     Private Sub BtnCubeSinOrden_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnQuitarOrden.ItemClick
@@ -164,13 +155,13 @@ Public Class frmInformes
         End Try
     End Sub
 
-    Private Sub CmenuClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnLines.ItemClick, BtnBars.ItemClick, BtnPies.ItemClick, BtnArea.ItemClick, BtnRadio.ItemClick, BtnVolume.ItemClick
+    Private Sub CmenuClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnLines.ItemClick, BtnBars.ItemClick, BtnPies.ItemClick, BtnArea.ItemClick, BtnRadio.ItemClick, BtnVolume.ItemClick
         Dim MyEstilBur As Integer
         Dim MyEstilGraf As Gallery
         Dim IdGraf As Integer
         ' Dispatch goes by caption text, so renaming a menu caption in the designer silently drops
         ' that chart type through Case Else.
-        Select Case CType(e, DevExpress.XtraBars.ItemClickEventArgs).Item.Caption
+        Select Case e.Item.Caption
             Case "Lines"
                 IdGraf = 1
                 MyEstilGraf = Gallery.Lines
@@ -200,16 +191,16 @@ Public Class frmInformes
         Select Case IdGraf
             Case 1 To 3
                 Generar_Grafico(MyGrid, Export.Tab.Caption, MyEstilGraf)
-                FrmChartFx.Focus()
+                frmChartFx.Focus()
             Case 4 To 6
                 Grafico_burbuja(MyGrid, Export.Tab.Caption, MyEstilBur)
-                FrmChartFx.Focus()
+                frmChartFx.Focus()
         End Select
 
     End Sub
 
 
-    Private Sub BtnCubeFiltros_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFooter.ItemClick
+    Private Sub BtnCubeFooter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFooter.ItemClick
         Export.Tab = Me.FatTabCnt.SelectedItem
         If Export.Tab.Caption = "Help" Then Exit Sub
         Dim MyGrid As ContourGrid = Export.Tab.Controls.Item(0)
@@ -412,7 +403,6 @@ Public Class frmInformes
                 Titulo = Name
             End If
 
-            GridCubo = New ContourGrid()
             ' The grid shown is the client of the first view of the first slice, so it belongs to
             ' the loaded cube.
             GridCubo = CType(CuboMicro.Cube.Slices(0).Views(0), ContourView).Client
@@ -542,7 +532,6 @@ Public Class frmInformes
         Dim ArchivoCube As String = "fileExcelOutlook"
         Export.Tab = Me.FatTabCnt.SelectedItem
         If Export.Tab.Caption = "Help" Then Exit Sub
-        Dim MyGrid As ContourGrid = Export.Tab.Controls.Item(0)
         MostrarProgressBar("Email", "Saving report...", 2)
         PerformStep("Saving report...")
         Export.ExportCube(1, 1, True, ArchivoCube)
@@ -662,7 +651,6 @@ Public Class frmInformes
     End Sub
 
     Private Sub BtnAbrirFormato_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnAbrirFormato.ItemClick
-        Dim ArchivoCube As String = ""
         Dim ArchivoFormato As OpenFileDialog = New OpenFileDialog()
 
         Try
@@ -670,8 +658,8 @@ Public Class frmInformes
             Export.Tab = Me.FatTabCnt.SelectedItem
             If Export.Tab.Caption = "Help" Then Exit Sub
             ' Tag holds the cube's source. Formats are refused for cubes loaded from a URL.
-            If CBool(Export.Tab.Tag.Contains("http:")) = True Then
-                MessageBox.Show("Automatic formatting does not apply with " & Chr(13) & Chr(10) & "'cubes' stored on the Internet.", "ZalriDor", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            If Export.Tab.Tag.Contains("http:") Then
+                MessageBox.Show("Automatic formatting does not apply with " & vbCrLf & "'cubes' stored on the Internet.", "ZalriDor", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Exit Sub
             End If
             Dim MyGrid As ContourGrid = Export.Tab.Controls.Item(0)
@@ -681,9 +669,8 @@ Public Class frmInformes
             Dim result As DialogResult = ArchivoFormato.ShowDialog()
             If result = DialogResult.OK Then
                 Cursor.Current = Cursors.WaitCursor
-                ArchivoCube = ArchivoFormato.FileName
 
-                Dim MiCubo As MicroCube = MicroCube.LoadMetadata(ArchivoCube, CubeLoadSaveMode.Binary)
+                Dim MiCubo As MicroCube = MicroCube.LoadMetadata(ArchivoFormato.FileName, CubeLoadSaveMode.Binary)
                 ' Binds the loaded layout to the tab's original cube file from Tag.
                 MiCubo.Cube.SetDataBinding(Nothing, Export.Tab.Tag)
 
@@ -691,7 +678,7 @@ Public Class frmInformes
                 ' refused format leaves the tab as it was. The grid built from the format file then
                 ' takes its place at Controls(0).
                 Export.Tab.Controls.Remove(MyGrid)
-                MyGrid = CType(CType(MiCubo.Cube.Slices(0).Views(0), ContourView).Client, ContourGrid)
+                MyGrid = CType(MiCubo.Cube.Slices(0).Views(0), ContourView).Client
                 MyGrid.Dock = DockStyle.Fill
 
                 MyGrid.View.Active = True
@@ -702,14 +689,13 @@ Public Class frmInformes
             End If
         Catch ex As Exception
             ' Inside Catch, Err.Number and Err.Description describe the exception just caught.
-            MessageBox.Show("Error Number:  " & Err.Number & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Description:     " & Err.Description & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "Make sure the format is trying to load is " & Chr(13) & Chr(10) & "compatible with the 'cube' selected.", "ZalriDor", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("Error Number:  " & Err.Number & vbCrLf & vbCrLf & "Description:     " & Err.Description & vbCrLf & vbCrLf & "Make sure the format is trying to load is " & vbCrLf & "compatible with the 'cube' selected.", "ZalriDor", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Cursor.Current = Cursors.Default
         End Try
 
     End Sub
 
     Private Sub BtnGuardarFormato_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles BtnGuardarFormato.ItemClick
-        Dim ArchivoCube As String = ""
         Dim ArchivoFormato As SaveFileDialog = New SaveFileDialog()
 
         Try
@@ -721,10 +707,9 @@ Public Class frmInformes
             ArchivoFormato.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyDocuments
             Dim result As DialogResult = ArchivoFormato.ShowDialog()
             If result = DialogResult.OK Then
-                ArchivoCube = ArchivoFormato.FileName
                 ' Saves only the layout metadata, in the same Binary mode BtnAbrirFormato loads
                 ' with.
-                MicroCube.SaveMetadata(MyGrid.View.Cube, ArchivoCube, CubeLoadSaveMode.Binary)
+                MicroCube.SaveMetadata(MyGrid.View.Cube, ArchivoFormato.FileName, CubeLoadSaveMode.Binary)
             End If
         Catch ex As Exception
             MessageBox.Show(Err.Description, "ZalriDor", MessageBoxButtons.OK, MessageBoxIcon.Warning)
