@@ -1,4 +1,3 @@
-Imports ChartFX.WinForms
 Public Delegate Sub UtilRegistryEventHandler(ByVal message As String)
 Module Conexion
     Public WebDs As WebRef.Service

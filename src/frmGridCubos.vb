@@ -10,10 +10,8 @@ Public Class frmGridCubos
 
     Private Sub RellenarGrid()
         Try
-            Dim Operacion As DataGridViewButtonColumn
             Dim ds As New DataSet
             Dim sq As String
-            Operacion = New DataGridViewButtonColumn()
             sq = "Select Nombre as Name,Descripcion as Description,FechaSubida as Date,c.Idcubo from cubos c, CubosUsuarios Cu where c.IdCubo=Cu.IdCubo and cu.IdUser='" _
                 & Replace(MyUser, "'", "''") & "' and cu.Password='" & Replace(MyPassword, "'", "''") & _
                 "' order by fechasubida desc"
@@ -49,7 +47,7 @@ Public Class frmGridCubos
                 End With
             End With
         Catch ex As Exception
-            MessageBox.Show("Error connecting with PELRAVEL Server." & Chr(13) & Chr(10) & "Please make sure the internet connection is available.".ToString & Chr(13) & Chr(10) & Chr(13) & Chr(10) & ex.Message, "ZalriDor {OnLine}", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show("Error connecting with PELRAVEL Server." & vbCrLf & "Please make sure the internet connection is available." & vbCrLf & vbCrLf & ex.Message, "ZalriDor {OnLine}", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
         BtnAceptar.Text = "Refresh"
         BtnAbrir.Enabled = True
@@ -88,11 +86,11 @@ Public Class frmGridCubos
                     sq = "insert into cubosabiertos values('" & Replace(MyUser, "'", "''") & "','','" & Replace(MyUnico, "'", "''") & "',getdate()," & ListView.SelectedItems(0).Tag & ")"
                     WebDs.MyReader(sq, False, "SERVICE_KEY_PLACEHOLDER", "Table", "Visualizer")
                 Catch ex As Exception
-                    MsgBox("Error opening file." & Chr(13) & Chr(10) & ex.Message, MsgBoxStyle.Critical, "ZalriDor {OnLine}")
+                    MsgBox("Error opening file." & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ZalriDor {OnLine}")
                 End Try
             End If
         Catch ex As Exception
-            MsgBox("Error downloading file." & Chr(13) & Chr(10) & ex.Message, MsgBoxStyle.Critical, "ZalriDor {OnLine}")
+            MsgBox("Error downloading file." & vbCrLf & ex.Message, MsgBoxStyle.Critical, "ZalriDor {OnLine}")
         End Try
         Cursor.Current = Cursors.Default
         TstripLbExecute.Visible = False

@@ -50,8 +50,7 @@ Public Class frmPass
 
                 End With
 
-                Dim Parameter As String = System.Windows.Forms.Application.ExecutablePath
-                UtilRegistry.AsociarExtension("cube", Parameter, "PELRAVEL", "open", "PELRAVEL CUBE")
+                UtilRegistry.AsociarExtension("cube", System.Windows.Forms.Application.ExecutablePath, "PELRAVEL", "open", "PELRAVEL CUBE")
                 frmInformes.Show()
                 Me.Close()
 
@@ -59,10 +58,10 @@ Public Class frmPass
                 ' before the first comma.
                 If My.Application.CommandLineArgs.Count > 0 Then
 
-                    Dim sp() As String = Split(My.Application.CommandLineArgs(0).ToString, ",")
+                    Dim sp() As String = Split(My.Application.CommandLineArgs(0), ",")
 
 
-                    frmInformes.AbrirCubo(sp(0).ToString, "")
+                    frmInformes.AbrirCubo(sp(0), "")
 
                 End If
 
