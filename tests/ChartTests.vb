@@ -2,7 +2,7 @@ Imports ChartFX.WinForms
 Imports FarsiLibrary.Win
 
 ''' <summary>
-''' Job 11: each chart item adds a numbered tab to the chart window, drawn with the numbers of
+''' Each chart item adds a numbered tab to the chart window, drawn with the numbers of
 ''' the grid, its vertical axis collapsed and without totals.
 ''' </summary>
 Public Class ChartTests

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 17: the DataBase window against the web service stand-in, started in this process.
+''' The DataBase window against the web service stand-in, started in this process.
 ''' </summary>
 Public Class DatabaseTests
     Private Shared Function Entrar(ByVal Usuario As String, ByVal Clave As String, ByVal Lista As List(Of String)) As Action(Of Form)

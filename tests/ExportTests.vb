@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 12: each export item writes the grid as shown, headers and numbers, into the file the
+''' Each export item writes the grid as shown, headers and numbers, into the file the
 ''' user picks; a cancelled dialog writes nothing.
 ''' </summary>
 Public Class ExportTests

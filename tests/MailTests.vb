@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 13: both e-mail items show the progress window for their two steps and leave one message
+''' Both e-mail items show the progress window for their two steps and leave one message
 ''' in the mail client's outbox with the file of the selected tab attached.
 ''' </summary>
 Public Class MailTests

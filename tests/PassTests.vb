@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Jobs 1 and 2: the workstation-key window and what a valid start joins (no test passes the
+''' The workstation-key window and what a valid start joins (no test passes the
 ''' check: the start's steps are run behind it).
 ''' </summary>
 Public Class PassTests
