@@ -88,17 +88,17 @@ Module ChartFX
                         vResult = cell.GetValue(mview.VisibleFacts(0))
 
                         If vResult.IsValid Then
-                            Dim de_a As ContourComponents.OLAP.ContourDatapoint
-                            de_a = mview.HorizontalAxis.Sections(nv_x).Datapoint
+                            Dim Punto As ContourComponents.OLAP.ContourDatapoint
+                            Punto = mview.HorizontalAxis.Sections(nv_x).Datapoint
 
                             ' Axis label is the last dimension value, prefixed with the first one
                             ' when there are two or more. For example, "North" and "Q1" give
                             ' "North/Q1"; any dimensions in between are not shown.
-                            If de_a.Cardinality > 0 Then
-                                If Not IsNothing(de_a.GetDimValue(de_a.Cardinality - 1)) Then ' Etiquetas ejes
-                                    Str = de_a.GetDimValue(de_a.Cardinality - 1).ToString
-                                    If de_a.Cardinality > 1 Then
-                                        Str = de_a.GetDimValue(0).ToString & "/" & Str
+                            If Punto.Cardinality > 0 Then
+                                If Not IsNothing(Punto.GetDimValue(Punto.Cardinality - 1)) Then ' Etiquetas ejes
+                                    Str = Punto.GetDimValue(Punto.Cardinality - 1).ToString
+                                    If Punto.Cardinality > 1 Then
+                                        Str = Punto.GetDimValue(0).ToString & "/" & Str
                                     End If
                                 End If
                             End If
@@ -119,11 +119,11 @@ Module ChartFX
                     ' Series text joins every non-null dimension value with "/" and then drops the
                     ' trailing separator. If every value is null, the text is empty.
                     If mview.VerticalAxis.Sections(nv_y).Datapoint.Cardinality > 0 Then
-                        Dim de_a As ContourComponents.OLAP.ContourDatapoint ' Etiquetas series
-                        de_a = mview.VerticalAxis.Sections(nv_y).Datapoint
-                        For contV = 0 To de_a.Cardinality - 1
-                            If Not IsNothing(de_a.GetDimValue(contV)) Then
-                                Str = Str & (de_a.GetDimValue(contV)).ToString & "/"
+                        Dim Punto As ContourComponents.OLAP.ContourDatapoint ' Etiquetas series
+                        Punto = mview.VerticalAxis.Sections(nv_y).Datapoint
+                        For contV = 0 To Punto.Cardinality - 1
+                            If Not IsNothing(Punto.GetDimValue(contV)) Then
+                                Str = Str & (Punto.GetDimValue(contV)).ToString & "/"
                             End If
                         Next
                         If Str <> "" Then
@@ -180,13 +180,13 @@ Module ChartFX
                             cell = mview.Cell(nv_x, nv_yint)
                             vResult = cell.GetValue(mview.VisibleFacts(1))
                             If vResult.IsValid Then
-                                Dim de_a As ContourComponents.OLAP.ContourDatapoint
-                                de_a = mview.HorizontalAxis.Sections(nv_x).Datapoint
+                                Dim Punto As ContourComponents.OLAP.ContourDatapoint
+                                Punto = mview.HorizontalAxis.Sections(nv_x).Datapoint
 
-                                If de_a.Cardinality > 0 AndAlso Not IsNothing(de_a.GetDimValue(de_a.Cardinality - 1)) Then
-                                    Str = (de_a.GetDimValue(de_a.Cardinality - 1)).ToString ' Etiquetas ejes
-                                    If de_a.Cardinality > 1 Then
-                                        Str = de_a.GetDimValue(0).ToString & "/" & Str
+                                If Punto.Cardinality > 0 AndAlso Not IsNothing(Punto.GetDimValue(Punto.Cardinality - 1)) Then
+                                    Str = (Punto.GetDimValue(Punto.Cardinality - 1)).ToString ' Etiquetas ejes
+                                    If Punto.Cardinality > 1 Then
+                                        Str = Punto.GetDimValue(0).ToString & "/" & Str
                                     End If
                                 End If
 
@@ -199,10 +199,10 @@ Module ChartFX
                         Next
 
                         If mview.VerticalAxis.Sections(nv_yint).Datapoint.Cardinality > 0 Then
-                            Dim de_a As ContourComponents.OLAP.ContourDatapoint ' Etiquetas series
-                            de_a = mview.VerticalAxis.Sections(nv_yint).Datapoint
-                            For contV = 0 To de_a.Cardinality - 1
-                                If Not IsNothing(de_a.GetDimValue(contV)) Then Str = Str & (de_a.GetDimValue(contV)).ToString & "/"
+                            Dim Punto As ContourComponents.OLAP.ContourDatapoint ' Etiquetas series
+                            Punto = mview.VerticalAxis.Sections(nv_yint).Datapoint
+                            For contV = 0 To Punto.Cardinality - 1
+                                If Not IsNothing(Punto.GetDimValue(contV)) Then Str = Str & (Punto.GetDimValue(contV)).ToString & "/"
                             Next
                             If Str <> "" Then Str = Str.Substring(0, Str.Length - 1)
                             .Series(nv_yint + nv_yndx).Text = Str
@@ -301,13 +301,13 @@ Module ChartFX
                         ' When the size fact is invalid, both the value and the size point are
                         ' plotted as 0 and the axis label for that point is left unchanged.
                         If vResult_1.IsValid Then
-                            Dim de_a As ContourComponents.OLAP.ContourDatapoint
-                            de_a = mview.HorizontalAxis.Sections(nv_x).Datapoint
+                            Dim Punto As ContourComponents.OLAP.ContourDatapoint
+                            Punto = mview.HorizontalAxis.Sections(nv_x).Datapoint
 
-                            If de_a.Cardinality > 0 AndAlso Not IsNothing(de_a.GetDimValue(de_a.Cardinality - 1)) Then
-                                Str = (de_a.GetDimValue(de_a.Cardinality - 1)).ToString ' Etiquetas ejes
-                                If de_a.Cardinality > 1 Then
-                                    Str = de_a.GetDimValue(0).ToString & "/" & Str
+                            If Punto.Cardinality > 0 AndAlso Not IsNothing(Punto.GetDimValue(Punto.Cardinality - 1)) Then
+                                Str = (Punto.GetDimValue(Punto.Cardinality - 1)).ToString ' Etiquetas ejes
+                                If Punto.Cardinality > 1 Then
+                                    Str = Punto.GetDimValue(0).ToString & "/" & Str
                                 End If
                             End If
                             If vResult_2.IsValid Then                 ' Calculo balores para el eje secundario SizeY
@@ -337,10 +337,10 @@ Module ChartFX
                     Next
 
                     If mview.VerticalAxis.Sections(nv_y).Datapoint.Cardinality > 0 Then
-                        Dim de_a As ContourComponents.OLAP.ContourDatapoint
-                        de_a = mview.VerticalAxis.Sections(nv_y).Datapoint
-                        For t As Integer = 0 To de_a.Cardinality - 1
-                            If Not IsNothing(de_a.GetDimValue(t)) Then Str = Str & (de_a.GetDimValue(t)).ToString & "/"
+                        Dim Punto As ContourComponents.OLAP.ContourDatapoint
+                        Punto = mview.VerticalAxis.Sections(nv_y).Datapoint
+                        For t As Integer = 0 To Punto.Cardinality - 1
+                            If Not IsNothing(Punto.GetDimValue(t)) Then Str = Str & (Punto.GetDimValue(t)).ToString & "/"
                         Next
                         If Str <> "" Then Str = Str.Substring(0, Str.Length - 1)
                         .Series(SerieValores).Text = Str
